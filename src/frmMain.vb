@@ -38,6 +38,11 @@ Partial Public Class frmMain
 
     End Sub
 
+    Private Sub mnuSort_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        objSort = New frmSort
+        objSort.Show()
+    End Sub
+
     Private Sub mnuQuit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuQuit.Click
         Me.Close()
     End Sub

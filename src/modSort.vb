@@ -254,7 +254,7 @@ ResumeSearch:
         Select Case MatchCondition And 3 'Bitwise comparison
             Case modTextMan.MatchCondition.Exact
                 MatchResult = StrComp(ArrayCompVal, ExpressComVal, CompareMethod)
-            Case modTextMan.MatchCondition.Leading
+            Case modTextMan.MatchCondition.FirstOfSearch
                 ' Expression is cut to the element's length, so an element that is a prefix of
                 ' Expression matches.
                 If ArrayCompVal.Length < ExpressComVal.Length Then
@@ -262,7 +262,7 @@ ResumeSearch:
                 End If
 
                 MatchResult = StrComp(ArrayCompVal, ExpressComVal, CompareMethod)
-            Case modTextMan.MatchCondition.CaseInsensitive
+            Case modTextMan.MatchCondition.FirstOfMatch
                 ' The element is cut to Expression's length, so Expression matching the element's
                 ' start counts as a hit. ReturnString then returns this shortened text.
                 If ExpressComVal.Length < ArrayCompVal.Length Then

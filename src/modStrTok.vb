@@ -45,7 +45,6 @@ Module modStrTok
         Dim vTok As String
         Dim InsideQuotes As Boolean
         Dim strResults As String
-        Dim SubExp As String
         Dim ECQCOFIQ As String
         Dim StringAvail As Boolean
 
@@ -108,7 +107,7 @@ Module modStrTok
                 InsideQuotes = Not InsideQuotes
                 If vLoop > 0 Then
                     vTok = Str_Renamed.Substring(vLoop - 1, 1)
-                    If vTok = SubExp Then
+                    If vTok = EscapeChar Then
                         InsideQuotes = Not InsideQuotes
                     End If
                 End If
@@ -147,9 +146,8 @@ Module modStrTok
             vPos = Pos
         End If
 
-        ' Scanning always starts at the first quote character in StrData. The opening quote and
-        ' the closing quote are not copied.
-        vPos = StrData.IndexOf(ECQCOFIQ)
+        ' The opening quote and the closing quote are not copied.
+        vPos = StrData.IndexOf(ECQCOFIQ, CInt(vPos))
         If vPos <> -1 Then
             For vloop = vPos To Len(StrData) - 1 Step 1
                 SubExp = StrData.Substring(vloop, 1)
