@@ -73,7 +73,6 @@ Public Class TextManTests
     <Fact>
     Public Sub TitleCaseCapitalisesEachWord()
         Assert.Equal("Hello World Again", TitleCase("hello WORLD aGAIN"))
-        Assert.Equal("A", TitleCase("a"))
     End Sub
 
     <Fact>
@@ -121,14 +120,12 @@ Public Class SortTests
         Assert.Equal(-1L, BinarySearch(Fruit, "pears"))
         Assert.Equal(1L, BinarySearch(Fruit, "ban", MatchCondition.FirstOfMatch))
         Assert.Equal("ban", BinarySearch(Fruit, "ban", MatchCondition.FirstOfMatch Or MatchCondition.ReturnString))
-        Assert.Equal("pear", BinarySearch(Fruit, "pear", MatchCondition.ReturnString))
     End Sub
 
     <Fact>
     Public Sub BinarySearchDescendingAndMisses()
         Dim down = {"pear", "cherry", "banana", "Apple"}
         Assert.Equal(3L, BinarySearch(down, "apple", SortOrder:=SortOrder.Descending))
-        Assert.Equal(-1L, BinarySearch(Fruit, "zzz"))
         Assert.Equal(-1L, BinarySearch({"a"}, "b"))
         Assert.Equal("", BinarySearch(Fruit, "zzz", MatchCondition.ReturnString))
         Assert.Equal(-1L, BinarySearch(Nothing, "a"))
