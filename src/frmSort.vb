@@ -31,6 +31,7 @@ Public Class frmSort
                 .Clear()
             End With
             lbUnsorted.Items.Clear()
+            Erase m_Strings
 
             Dim intFile As Integer
             intFile = FreeFile()

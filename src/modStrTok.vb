@@ -229,7 +229,8 @@ Module modStrTok
             vLoop += 1
             vTok = StrTok("", Separator, False, SkipQuote)
         Loop
-        StrTok(SavedStr, "", True)
+        ' Assigned directly, since SyncTok cannot set an empty remainder.
+        Str_Renamed = SavedStr
 
         BatchParse = strResults
     End Function
@@ -246,7 +247,8 @@ Module modStrTok
         vloop = 0
         Do While vloop < vXCount
             vSPOS = x.IndexOf("%", CInt(vloop))
-            If vSPOS <> -1 Then
+            ' A % without two characters after it is kept as text.
+            If vSPOS <> -1 And vSPOS + 2 < vXCount Then
                 If vSPOS - vloop >= 0 Then
                     vStr = x.Substring(vloop, vSPOS - vloop)
                 Else

@@ -18,7 +18,7 @@ Module modTextMan
     ''' WORLD" becomes "Hello World". Input needs at least one character for Substring(0, 1).
     ''' </summary>
     Public Function TitleCase(ByVal varInput As String) As String
-        Dim lSearchStart As Long = 1
+        Dim lSearchStart As Long = 0
         Dim lCompareTo As Long = Len(varInput)
         Dim lSpacePosition As Long
 
@@ -26,9 +26,9 @@ Module modTextMan
         Dim vLetter As String
 
         varInput = UCase(varInput.Substring(0, 1)) & LCase(varInput.Substring(1))
-        TitleCase = varInput.Substring(0, 1)
+        TitleCase = ""
 
-        While lSearchStart <= lCompareTo And lSearchStart > 0
+        While lSearchStart <= lCompareTo And lSearchStart >= 0
             lSpacePosition = varInput.IndexOf(" ", CInt(lSearchStart))
             If lSpacePosition <> -1 Then
                 If lSpacePosition - lSearchStart >= 0 Then
@@ -36,10 +36,12 @@ Module modTextMan
                 Else
                     vBefore = ""
                 End If
-                vLetter = UCase(varInput.Substring(lSpacePosition + 1, 1))
+                ' Mid gives "" after a last space; a second space is left for the next pass.
+                vLetter = UCase(Mid(varInput, lSpacePosition + 2, 1))
+                If vLetter = " " Then vLetter = ""
                 TitleCase &= vBefore & " " & vLetter
-                ' Skip the space and the letter already appended.
-                lSearchStart = lSpacePosition + 2
+                ' Skip the space and the letter, if any, already appended.
+                lSearchStart = lSpacePosition + 1 + Len(vLetter)
 
             Else
                 If lSearchStart <= lCompareTo Then
@@ -66,7 +68,8 @@ Module modTextMan
         SearchStart = 0
         Do While SearchStart < StrLength And SearchStart >= 0
             lRetPos = InputStr.IndexOf(Search, CInt(SearchStart))
-            If lRetPos <> -1 Then
+            ' An empty Search matches nothing, so the input is kept as it is.
+            If lRetPos <> -1 And Search <> "" Then
                 If lRetPos - SearchStart >= 0 Then
                     vBefore = InputStr.Substring(SearchStart, lRetPos - SearchStart)
                 Else

@@ -106,6 +106,12 @@ Public Class FormTests
             ' Cancel keeps what was loaded.
             Browse(f, "")
             Assert.Equal(4, f.lbSorted.Items.Count)
+
+            ' An empty file leaves nothing of the last one to search.
+            IO.File.WriteAllText(path, "")
+            Browse(f, path)
+            Search(f, "pear")
+            Assert.Equal("(No Match Found)", f.tbResult.Text)
         End Using
         IO.File.Delete(path)
     End Sub

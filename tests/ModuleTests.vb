@@ -20,6 +20,10 @@ Public Class StrTokTests
         Assert.Equal("x", StrTok("x;y;z", ";"))
         BatchParse("a,b", ",")
         Assert.Equal("y", StrTok("", ";"))
+        ' With no scan in progress, an empty piece's leftover is not kept either.
+        Assert.Equal("z", StrTok("", ";"))
+        BatchParse("a,,b", ",")
+        Assert.Null(StrTok("", ","))
     End Sub
 
     <Fact>
@@ -73,6 +77,7 @@ Public Class TextManTests
     <Fact>
     Public Sub TitleCaseCapitalisesEachWord()
         Assert.Equal("Hello World Again", TitleCase("hello WORLD aGAIN"))
+        Assert.Equal(" Hello  World ", TitleCase(" hello  world "))
     End Sub
 
     <Fact>
@@ -80,6 +85,7 @@ Public Class TextManTests
         Assert.Equal("a+b+c", SearchReplace("a-b-c", "-", "+"))
         Assert.Equal("ba", SearchReplace("aaa", "aa", "b"))
         Assert.Null(SearchReplace("", "-", "+"))
+        Assert.Equal("abc", SearchReplace("abc", "", "+"))
     End Sub
 
 End Class
