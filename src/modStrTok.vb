@@ -1,13 +1,12 @@
 Option Strict Off
 Option Explicit On
 ''' <summary>
-''' Module state: Str_Renamed holds the text StrTok has not yet consumed, so every StrTok caller in
+''' Module state: Remainder holds the text StrTok has not yet consumed, so every StrTok caller in
 ''' the program shares one scan position.
 ''' </summary>
 Module modStrTok
 
-    'UPGRADE_NOTE: Str was upgraded to Str_Renamed. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="A9E4979A-37FA-4718-9994-97DD76ED70A7"'
-    Private Str_Renamed As String
+    Private Remainder As String
 
     ''' <summary>
     ''' Collapses each run of spaces into a single space; other whitespace such as tabs is copied as
@@ -45,22 +44,22 @@ Module modStrTok
         Dim vTok As String
         Dim InsideQuotes As Boolean
         Dim strResults As String
-        Dim ECQCOFIQ As String
+        Dim vQuote As String
         Dim StringAvail As Boolean
 
         ' An empty QuoteChar falls back to a double quote.
         If QuoteChar = "" Then
-            ECQCOFIQ = """"
+            vQuote = """"
         Else
-            ECQCOFIQ = QuoteChar
+            vQuote = QuoteChar
         End If
 
         If SyncTok = True Then
             If ScanString = "" Then
-                StrTok = Str_Renamed
+                StrTok = Remainder
                 Exit Function
             End If
-            Str_Renamed = ScanString
+            Remainder = ScanString
             Exit Function
         End If
 
@@ -68,45 +67,45 @@ Module modStrTok
         If Token = "" Then Exit Function
 
         If ScanString <> vbNullString Then
-            Str_Renamed = ScanString
+            Remainder = ScanString
         End If
 
-        If Str_Renamed = vbNullString Then Exit Function
+        If Remainder = vbNullString Then Exit Function
 
-        If Str_Renamed.Length >= Token.Length Then
-            If Str_Renamed.Substring(0, Token.Length - 1) = Token Then
-                Str_Renamed = Str_Renamed.Substring(Token.Length - 1)
+        If Remainder.Length >= Token.Length Then
+            If Remainder.Substring(0, Token.Length - 1) = Token Then
+                Remainder = Remainder.Substring(Token.Length - 1)
                 StrTok = ""
                 Exit Function
             End If
         End If
 
         StringAvail = SkipQuotes
-        For vLoop = 0 To Str_Renamed.Length - 1
-            vTok = Str_Renamed.Substring(vLoop, Len(Token))
+        For vLoop = 0 To Remainder.Length - 1
+            vTok = Remainder.Substring(vLoop, Len(Token))
             ' A separator inside quotes ends the token only when SkipQuotes is off.
             If vTok = Token And (InsideQuotes = False Or StringAvail = False) Then
                 ' A separator at the very end of the text does not split. The loop stops and the
                 ' text before it is returned as the last token, so "a,b," yields "a" then "b".
-                If vLoop + Len(Token) <= Str_Renamed.Length - 1 Then
+                If vLoop + Len(Token) <= Remainder.Length - 1 Then
                     StrTok = strResults
                     ' Keep only the text after the separator for the next call.
-                    Str_Renamed = Str_Renamed.Substring(vLoop + Len(Token))
+                    Remainder = Remainder.Substring(vLoop + Len(Token))
                     Exit Function
                 Else
                     Exit For
                 End If
             End If
 
-            vTok = Str_Renamed.Substring(vLoop, 1)
+            vTok = Remainder.Substring(vLoop, 1)
             strResults = strResults & vTok
 
             ' Quote characters stay in the token; they only switch whether separators are
             ' honoured.
-            If vTok = ECQCOFIQ And StringAvail = True Then
+            If vTok = vQuote And StringAvail = True Then
                 InsideQuotes = Not InsideQuotes
                 If vLoop > 0 Then
-                    vTok = Str_Renamed.Substring(vLoop - 1, 1)
+                    vTok = Remainder.Substring(vLoop - 1, 1)
                     If vTok = EscapeChar Then
                         InsideQuotes = Not InsideQuotes
                     End If
@@ -117,12 +116,12 @@ Module modStrTok
         ' No separator was left, so the whole remainder is the last token and the state is
         ' cleared. The next continuing call returns Nothing.
         StrTok = strResults
-        Str_Renamed = vbNullString
+        Remainder = vbNullString
     End Function
 
     Function QuoteFromHere(ByVal StrData As String, ByVal Pos As System.Int64, Optional ByVal QuoteChar As String = """", Optional ByVal EscapeChar As String = "\", Optional ByVal WithQuotes As Boolean = False) As String
         Dim vloop As System.Int64
-        Dim ECQCOFIQ As String
+        Dim vQuote As String
         Dim InsideQuotes As Boolean
         Dim ECHAR As String
         Dim vPos As System.Int64
@@ -130,9 +129,9 @@ Module modStrTok
         Dim SubExp As String
 
         If QuoteChar = "" Then
-            ECQCOFIQ = """"
+            vQuote = """"
         Else
-            ECQCOFIQ = QuoteChar
+            vQuote = QuoteChar
         End If
 
         ECHAR = EscapeChar
@@ -147,11 +146,11 @@ Module modStrTok
         End If
 
         ' The opening quote and the closing quote are not copied.
-        vPos = StrData.IndexOf(ECQCOFIQ, CInt(vPos))
+        vPos = StrData.IndexOf(vQuote, CInt(vPos))
         If vPos <> -1 Then
             For vloop = vPos To Len(StrData) - 1 Step 1
                 SubExp = StrData.Substring(vloop, 1)
-                If SubExp = ECQCOFIQ Then
+                If SubExp = vQuote Then
                     InsideQuotes = Not InsideQuotes 'Toggle Quote
 
                     'This section should determine if the quote character has been escaped...
@@ -172,7 +171,7 @@ Module modStrTok
                         'Doubt minor characters won't work decently (if at all) in this...
                         'At least with single and double quotes.  Can you imagine their Peking operatic equivalents? ;-P
                         If SubExp.Substring(1) = ECHAR And SubExp.IndexOf(ECHAR & ECHAR) = -1 Then
-                            strResults = strResults & ECQCOFIQ
+                            strResults = strResults & vQuote
                             InsideQuotes = Not InsideQuotes
                         End If
                     End If
@@ -201,7 +200,7 @@ Module modStrTok
             Next vloop
 
             If WithQuotes = True Then
-                strResults = ECQCOFIQ & strResults & ECQCOFIQ
+                strResults = vQuote & strResults & vQuote
             End If
             ' If StrData has no quote character the function returns Nothing.
             QuoteFromHere = strResults
@@ -211,15 +210,13 @@ Module modStrTok
     'Batch Scan Function
     Function BatchParse(ByVal Scan As String, ByVal Separator As String, Optional ByVal SkipQuote As Boolean = False) As String()
         Dim vLoop As System.Int64
-        Dim ScanStr As String
         Dim strResults() As String
         Dim vTok As String
         ' Save StrTok's shared remainder and restore it afterwards, so a scan the caller has in
         ' progress survives this call.
         Dim SavedStr As String = StrTok("", "", True)
 
-        ScanStr = Scan
-        vTok = StrTok(ScanStr, Separator, False, SkipQuote)
+        vTok = StrTok(Scan, Separator, False, SkipQuote)
         ' An empty token ends the loop, so "a,,b" yields only "a". Empty input returns an
         ' unallocated array.
         Do While vTok <> ""
@@ -230,7 +227,7 @@ Module modStrTok
             vTok = StrTok("", Separator, False, SkipQuote)
         Loop
         ' Assigned directly, since SyncTok cannot set an empty remainder.
-        Str_Renamed = SavedStr
+        Remainder = SavedStr
 
         BatchParse = strResults
     End Function
@@ -278,13 +275,11 @@ Module modStrTok
     Function URLHeaders(ByVal InputStr As String) As String()
         On Error Resume Next
         Dim vloop As System.Int64, vXCount As System.Int64
-        Dim x As String
         Dim strResults() As String
         Dim SplitRes() As String
         Dim SplitRes4Eq() As String
 
-        x = InputStr
-        SplitRes = BatchParse(x, "&", True)
+        SplitRes = BatchParse(InputStr, "&", True)
         vXCount = -1
         ' UBound throws on an unallocated array. On Error Resume Next then keeps -1, so input with
         ' no pairs returns Nothing.
@@ -311,13 +306,11 @@ Module modStrTok
     Function URLHash(ByVal InputStr As String) As String(,)
         On Error Resume Next
         Dim vloop As System.Int64, vXCount As System.Int64, vvCount As System.Int64
-        Dim x As String
         Dim strResults(,) As String
         Dim SplitRes() As String
         Dim SplitRes4Eq() As String
 
-        x = InputStr
-        SplitRes = BatchParse(x, "&", True)
+        SplitRes = BatchParse(InputStr, "&", True)
         vXCount = -1
         vXCount = UBound(SplitRes)
         If vXCount = -1 Then
