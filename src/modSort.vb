@@ -7,7 +7,7 @@ Module modSort
     ''' swap. UBound throws on an unallocated array because there is no error trap here.
     ''' </summary>
     Function BubbleSort(ByRef Strings() As String, Optional ByVal CompareMethod As Microsoft.VisualBasic.CompareMethod = vbTextCompare) As String()
-        Dim UBnd As System.Int64, vCount As System.Int64
+        Dim vIndex As System.Int64, vCount As System.Int64
         Dim SWAP As Integer
         Dim CompResult As Integer, Swapped As Integer
         Dim Half1 As String, Half2 As String
@@ -20,21 +20,21 @@ Module modSort
         Next
 
         Do While SWAP <> -1
-            For UBnd = 0 To UBound(Strings) - 1
-                Half1 = OutStr(UBnd)
-                Half2 = OutStr(UBnd + 1)
+            For vIndex = 0 To UBound(Strings) - 1
+                Half1 = OutStr(vIndex)
+                Half2 = OutStr(vIndex + 1)
                 CompResult = StrComp(Half1, Half2, CompareMethod)
 
                 ' Equal items are not swapped, which keeps their original order.
                 If CompResult <= 0 Then
-                    OutStr(UBnd) = Half1
-                    OutStr(UBnd + 1) = Half2
+                    OutStr(vIndex) = Half1
+                    OutStr(vIndex + 1) = Half2
                 Else
-                    OutStr(UBnd) = Half2
-                    OutStr(UBnd + 1) = Half1
+                    OutStr(vIndex) = Half2
+                    OutStr(vIndex + 1) = Half1
                     Swapped = 1
                 End If
-            Next UBnd
+            Next vIndex
 
             If Swapped = 1 Then
                 SWAP = 1
@@ -102,7 +102,7 @@ Module modSort
     ''' </summary>
     Private Function MergeArray(ByRef String1() As String, ByRef String2() As String, ByVal CompareMethod As Microsoft.VisualBasic.CompareMethod) As String()
         On Error Resume Next
-        Dim MCStr As Integer
+        Dim CompResult As Integer
         Dim Array1Size As System.Int64, Array2Size As System.Int64
         Dim Array1Pos As System.Int64, Array2Pos As System.Int64
         Dim Array3Pos As System.Int64
@@ -145,20 +145,20 @@ Module modSort
 
             ' Once one side is used up its index is past the end. The error is skipped by On Error
             ' Resume Next, and the bound checks below then take from the other side.
-            MCStr = StrComp(String1(Array1Pos), String2(Array2Pos), CompareMethod)
+            CompResult = StrComp(String1(Array1Pos), String2(Array2Pos), CompareMethod)
             ' On equal items both are copied, the first array's item first, which keeps the merge
             ' stable.
-            If MCStr = 0 And (Array1Pos <= UBound(String1) And Array2Pos <= UBound(String2)) Then
+            If CompResult = 0 And (Array1Pos <= UBound(String1) And Array2Pos <= UBound(String2)) Then
                 OutputStr(Array3Pos) = String1(Array1Pos)
                 OutputStr(Array3Pos + 1) = String2(Array2Pos)
                 Array3Pos = Array3Pos + 2
                 Array2Pos = Array2Pos + 1
                 Array1Pos = Array1Pos + 1
-            ElseIf (MCStr < 0 Or Array2Pos > UBound(String2)) And Array1Pos <= UBound(String1) Then
+            ElseIf (CompResult < 0 Or Array2Pos > UBound(String2)) And Array1Pos <= UBound(String1) Then
                 OutputStr(Array3Pos) = String1(Array1Pos)
                 Array1Pos = Array1Pos + 1
                 Array3Pos = Array3Pos + 1
-            ElseIf (MCStr > 0 Or Array1Pos > UBound(String1)) And Array2Pos <= UBound(String2) Then
+            ElseIf (CompResult > 0 Or Array1Pos > UBound(String1)) And Array2Pos <= UBound(String2) Then
                 OutputStr(Array3Pos) = String2(Array2Pos)
                 Array2Pos = Array2Pos + 1
                 Array3Pos = Array3Pos + 1
@@ -199,11 +199,8 @@ Module modSort
         MergeSortString = MergeArray(FirstSHalf, SecondSHalf, CompareMethod)
     End Function
 
-    'UPGRADE_NOTE: Out was upgraded to Out_Renamed. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="A9E4979A-37FA-4718-9994-97DD76ED70A7"'
     Function MergeSort(ByRef Strings() As String) As String()
-        Dim Out_Renamed() As String
-        Out_Renamed = MergeSortString(Strings, vbTextCompare)
-        MergeSort = Out_Renamed
+        MergeSort = MergeSortString(Strings, vbTextCompare)
     End Function
 
     ''' <summary>
