@@ -27,9 +27,7 @@ Public Class frmSort
             tbResult.Enabled = False
             lbIndex.Enabled = False
         Else
-            With lbSorted.Items
-                .Clear()
-            End With
+            lbSorted.Items.Clear()
             lbUnsorted.Items.Clear()
             Erase m_Strings
 
@@ -41,7 +39,6 @@ Public Class frmSort
             Dim lLineCount As Long
             Dim vLine As String
             Do While Not EOF(intFile)
-                vLine = ""
                 vLine = LineInput(intFile)
                 ' The array grows by one slot per line, so a three-line file ends with indices 0
                 ' to 2 and lLineCount 3.
@@ -91,7 +88,7 @@ Public Class frmSort
 
     Private Sub tbSearch_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles tbSearch.KeyDown
         ' Only a bare Enter searches; Enter with Shift, Ctrl or Alt does nothing.
-        If e.KeyCode = Keys.Enter And e.Modifiers = 0 Then
+        If e.KeyCode = Keys.Enter And e.Modifiers = Keys.None Then
             Dim lIndex As Long
             ' The search runs on the ascending sorted array from the load; a miss gives -1.
             lIndex = BinarySearch(m_Strings, Me.tbSearch.Text, MatchCondition.FirstOfSearch, CompareMethod.Text, SortOrder.Ascending)

@@ -82,7 +82,7 @@ Module modTextMan
                 SearchStart = lRetPos + Len(Search)
             Else
                 vBefore = InputStr.Substring(SearchStart, Len(InputStr) - SearchStart)
-                SearchReplace &= (vBefore)
+                SearchReplace &= vBefore
                 Exit Do
             End If
         Loop
